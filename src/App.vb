@@ -37,9 +37,17 @@ Friend Class App
     Get
       Dim procName As String = EXEName
       Dim procs() As Process = Process.GetProcessesByName(procName)
+      Dim copies As Integer = procs.Length
+      ' Under Mono the other copies go by the runtime's name, mono-sgen, and have the program
+      ' file among their modules.
+      For Each p As Process In Process.GetProcessesByName("mono-sgen")
+        For Each m As ProcessModule In p.Modules
+          If m.ModuleName = procName & ".exe" Then copies += 1
+        Next
+      Next
       ' The current process is in this list too, so more than one process with this name means
       ' another copy is already running.
-      If procs.Length > 1 Then
+      If copies > 1 Then
         Return True
       Else
         Return False

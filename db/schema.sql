@@ -1,0 +1,22 @@
+-- AP102 tables: shifts (Shift) and report time slots (RptTimeSet).
+CREATE TABLE IF NOT EXISTS Shift (
+  RNo INT AUTO_INCREMENT PRIMARY KEY,
+  ShiftID INT,
+  ShiftName VARCHAR(50),
+  TimeB CHAR(5),
+  TimeE CHAR(5),
+  Remark VARCHAR(200),
+  FileDate DATETIME DEFAULT CURRENT_TIMESTAMP,
+  UpdDate DATETIME
+) DEFAULT CHARSET = utf8mb4;
+
+CREATE TABLE IF NOT EXISTS RptTimeSet (
+  RNo INT AUTO_INCREMENT PRIMARY KEY,
+  ListNo INT,
+  RptTimeName VARCHAR(50),
+  TimeB CHAR(5),
+  TimeE CHAR(5),
+  Remark VARCHAR(200),
+  FileDate DATETIME DEFAULT CURRENT_TIMESTAMP,
+  UpdDate DATETIME
+) DEFAULT CHARSET = utf8mb4;
