@@ -4,11 +4,18 @@
 set -eu
 here=$(cd "$(dirname "$0")" && pwd)
 export DEBIAN_FRONTEND=noninteractive
-if ! command -v mono >/dev/null || ! command -v mariadbd >/dev/null || ! command -v xvfb-run >/dev/null; then
+if ! command -v mono >/dev/null || ! command -v mariadbd >/dev/null || ! command -v mousepad >/dev/null; then
   apt-get update -q
-  apt-get install -y -q mono-devel xvfb xauth mariadb-server fonts-wqy-microhei
+  apt-get install -y -q mono-devel xvfb xauth mariadb-server fonts-wqy-microhei \
+    xdg-utils desktop-file-utils mousepad
 fi
+# The log and error files open in a text editor (OpenTxtFile).
+update-desktop-database -q
+xdg-mime default org.xfce.mousepad.desktop text/x-log text/plain
 cp "$here/ap102.cnf" /etc/mysql/mariadb.conf.d/90-ap102.cnf
+if mariadb-admin ping >/dev/null 2>&1 && [ "$(mariadb -Nse 'select @@lower_case_table_names')" != 1 ]; then
+  mariadb-admin shutdown
+fi
 if ! mariadb-admin ping >/dev/null 2>&1; then
   # lower_case_table_names must be in force when the data folder is made.
   if [ ! -f /var/lib/mysql/.ap102 ]; then

@@ -87,9 +87,13 @@ Public Module bmBase
     Return IO.File.Exists(psPath)
   End Function
 
-  ' Opens the text file with the system's viewer.
+  ' Opens the text file with the system's viewer; Mono's shell opens no files, so xdg-open does.
   Public Sub OpenTxtFile(ByVal psPath As String)
-    Process.Start(psPath)
+    If Environment.OSVersion.Platform = PlatformID.Unix Then
+      Process.Start("xdg-open", """" & psPath & """")
+    Else
+      Process.Start(psPath)
+    End If
   End Sub
 
   ' The text as a quoted SQL literal, quotes doubled; with pbNullIfEmpty an empty text is NULL.
