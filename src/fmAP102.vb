@@ -6,6 +6,8 @@ Public Class fmAP102
     Private msVER_ID As String = "U.211227"
 
     Private msMODE As String = ""
+    ' The one tooltip of lblProgID: initForm makes it and lblProgID_Click changes its text.
+    Private vtip As ToolTip
 
 
     Private Const FGShift_RNo As Integer = 0
@@ -44,7 +46,7 @@ Public Class fmAP102
         Me.Cursor = Cursors.WaitCursor
         DoEvents()
 
-        Dim vtip As New ToolTip
+        vtip = New ToolTip(components)
         vtip.SetToolTip(Me.lblProgID, App.UpdateDate)
         Timer1.Interval = 1000
         Timer1.Enabled = True
@@ -171,7 +173,6 @@ L1:
         Dim finfo As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(pathString & "\" & fileName)
 
         Dim FileTime As Object = finfo.CreationTime
-        Dim vtip As New ToolTip
         vtip.SetToolTip(Me.lblProgID, FileTime)
 L0:
         On Error Resume Next
@@ -191,11 +192,11 @@ L1:
         Dim rs As FitsRS
         Dim vShiftID As String
         vShiftID = ""
-        ' The new ID is the largest ShiftID plus one, for example 7 becomes 8. EOF gives 1, and a
-        ' maximum that is not a positive number gives an empty ID.
+        ' The new ID is the largest ShiftID plus one, for example 7 becomes 8. An empty table (EOF
+        ' or a NULL maximum) gives 1, and a maximum that is not a positive number gives an empty ID.
         vSQL = "select max(shiftID) as maxID FROM SHIFT"
         rs = goFC.Execute(vSQL, 0)
-        If rs.EOF = True Then
+        If rs.EOF = True OrElse IsDBNull(rs.Item(0)) Then
             vShiftID = "1"
         Else
             vShiftID = rs.Item(0) & ""
@@ -238,6 +239,7 @@ L1:
         Dim vrow As Integer
         Dim vi As Integer
         Dim vRNo As String
+        Dim vFailed As Boolean
 
         vrow1 = fgShift.Row
         ' Row 0 is the header, so there is nothing to delete when the cursor is on it.
@@ -253,14 +255,18 @@ L1:
         For vrow = fgShift.Rows - 1 To 1 Step -1
             If fgShift.IsSelected(vrow) Then
                 vRNo = fgShift.Item(vrow, FGShift_RNo)
+                vFailed = False
                 ' A row without an RNo is removed from the grid only, but it still counts toward
-                ' the total shown.
+                ' the total shown. A row whose delete fails (L1 sets vFailed) stays and is not
+                ' counted.
                 If vRNo <> "" Then
                     vSQL = "Delete From Shift Where RNo = " & Val(vRNo)
                     goFC.Execute(vSQL, 0)
                 End If
-                fgShift.RemoveItem(vrow)
-                vi = vi + 1
+                If Not vFailed Then
+                    fgShift.RemoveItem(vrow)
+                    vi = vi + 1
+                End If
             End If
         Next
         msg = _T("共刪除資料筆數:", "") & vi
@@ -281,6 +287,7 @@ L0:
         Exit Sub
 L1:
         ErrorProc("cmdDel1_Click")
+        vFailed = True
         Resume Next
 
     End Sub
@@ -452,11 +459,11 @@ L1:
 
         Dim rs As FitsRS
         Dim vListNo As String
-        ' The rule matches cmdAdd1: the largest ListNo plus one, 1 on EOF, and empty when the
-        ' maximum is not positive.
+        ' The rule matches cmdAdd1: the largest ListNo plus one, 1 for an empty table, and empty
+        ' when the maximum is not positive.
         vSQL = "select max(ListNo) as maxID FROM RpttimeSet"
         rs = goFC.Execute(vSQL, 0)
-        If rs.EOF = True Then
+        If rs.EOF = True OrElse IsDBNull(rs.Item(0)) Then
             vListNo = "1"
         Else
             vListNo = rs.Item(0) & ""
@@ -492,6 +499,7 @@ L1:
         Dim vrow As Integer
         Dim vi As Integer
         Dim vRNo As String
+        Dim vFailed As Boolean
         vrow1 = fgRptTimeSet.Row
         If vrow1 < 1 Then GoTo L0
 
@@ -505,12 +513,15 @@ L1:
         For vrow = fgRptTimeSet.Rows - 1 To 1 Step -1
             If fgRptTimeSet.IsSelected(vrow) Then
                 vRNo = fgRptTimeSet.Item(vrow, FGRptTime_RNo)
+                vFailed = False
                 If vRNo <> "" Then
                     vSQL = "Delete From RptTimeSet Where RNo = " & Val(vRNo)
                     goFC.Execute(vSQL, 0)
                 End If
-                fgRptTimeSet.RemoveItem(vrow)
-                vi = vi + 1
+                If Not vFailed Then
+                    fgRptTimeSet.RemoveItem(vrow)
+                    vi = vi + 1
+                End If
             End If
         Next
         msg = _T("共刪除資料筆數:", "") & vi
@@ -530,6 +541,7 @@ L0:
         Exit Sub
 L1:
         ErrorProc("cmdDel2_Click")
+        vFailed = True
         Resume Next
 
     End Sub

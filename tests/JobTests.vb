@@ -100,7 +100,7 @@ Public Class JobTests
   Public Sub J2_AddShiftTakesNextID()
     Open()
     fm.cmdAdd1.PerformClick()
-    Assert.Equal("0", Rows("Select ShiftID From Shift"))
+    Assert.Equal("1", Rows("Select ShiftID From Shift"))
     goFC.Execute("Update Shift Set ShiftID = 7", 0)
     fm.cmdAdd1.PerformClick()
     Assert.Equal("7,8", Rows("Select ShiftID From Shift Order By ShiftID"))
@@ -147,6 +147,13 @@ Public Class JobTests
     Assert.Equal("1", GridCol(fm.fgShift, 1))
     Assert.Equal("共刪除資料筆數:2", fm.lblMsg.Text)
     Assert.All(Said, Sub(s) Assert.Equal("確定要刪除選取資料嗎?", s))
+    ' A delete that the database refuses leaves the row in the grid, uncounted.
+    goFC = New FitsConn("Server=localhost;Database=ap102_none;User ID=ap102;Password=ap102")
+    fm.fgShift.Row = 1
+    Answer(DialogResult.Yes)
+    fm.cmdDel1.PerformClick()
+    Assert.Equal("1", GridCol(fm.fgShift, 1))
+    Assert.Equal("共刪除資料筆數:0", fm.lblMsg.Text)
   End Sub
 
   <Fact>
@@ -154,7 +161,7 @@ Public Class JobTests
     Open()
     fm.tabPage.SelectedTab = fm.pag2
     fm.cmdAdd2.PerformClick()
-    Assert.Equal("0", Rows("Select ListNo From RptTimeSet"))
+    Assert.Equal("1", Rows("Select ListNo From RptTimeSet"))
     goFC.Execute("Update RptTimeSet Set ListNo = 4", 0)
     fm.cmdAdd2.PerformClick()
     Assert.Equal("4,5", Rows("Select ListNo From RptTimeSet Order By ListNo"))
@@ -200,12 +207,16 @@ Public Class JobTests
     Assert.Equal("格式(5碼): HH:mm", fm.lblMsg.Text)
   End Sub
 
-  ' The tip that a ToolTip of the form's code gives the label (Mono keeps them in MouseEnter).
-  Private Shared Function LastTip(ByVal lbl As Label) As String
+  ' The ToolTips that the form's code gives the label (Mono keeps them in MouseEnter).
+  Private Shared Function Tips(ByVal lbl As Label) As IEnumerable(Of ToolTip)
     Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static
     Dim events As ComponentModel.EventHandlerList = GetType(ComponentModel.Component).GetProperty("Events", flags).GetValue(lbl)
     Dim handler As [Delegate] = events(GetType(Control).GetField("MouseEnterEvent", flags).GetValue(Nothing))
-    Return handler.GetInvocationList().Select(Function(d) d.Target).OfType(Of ToolTip)().Last().GetToolTip(lbl)
+    Return handler.GetInvocationList().Select(Function(d) d.Target).OfType(Of ToolTip)().Distinct()
+  End Function
+
+  Private Shared Function LastTip(ByVal lbl As Label) As String
+    Return Tips(lbl).Last().GetToolTip(lbl)
   End Function
 
   <Fact>
@@ -216,6 +227,9 @@ Public Class JobTests
     ' Under the test host the startup folder is the host's, not the one that holds AP102.exe.
     Dim exe As String = IO.Path.Combine(Application.StartupPath, "AP102.exe")
     Assert.Equal(CStr(IO.File.GetCreationTime(exe)), LastTip(fm.lblProgID))
+    ' A click changes the label's one tooltip and adds none.
+    Raise(fm.lblProgID, "OnClick")
+    Assert.Equal(1, Tips(fm.lblProgID).Count())
   End Sub
 
   <Fact>
