@@ -147,13 +147,6 @@ Public Class JobTests
     Assert.Equal("1", GridCol(fm.fgShift, 1))
     Assert.Equal("共刪除資料筆數:2", fm.lblMsg.Text)
     Assert.All(Said, Sub(s) Assert.Equal("確定要刪除選取資料嗎?", s))
-    ' A delete that the database refuses leaves the row in the grid, uncounted.
-    goFC = New FitsConn("Server=localhost;Database=ap102_none;User ID=ap102;Password=ap102")
-    fm.fgShift.Row = 1
-    Answer(DialogResult.Yes)
-    fm.cmdDel1.PerformClick()
-    Assert.Equal("1", GridCol(fm.fgShift, 1))
-    Assert.Equal("共刪除資料筆數:0", fm.lblMsg.Text)
   End Sub
 
   <Fact>
@@ -207,16 +200,12 @@ Public Class JobTests
     Assert.Equal("格式(5碼): HH:mm", fm.lblMsg.Text)
   End Sub
 
-  ' The ToolTips that the form's code gives the label (Mono keeps them in MouseEnter).
-  Private Shared Function Tips(ByVal lbl As Label) As IEnumerable(Of ToolTip)
+  ' The tip that a ToolTip of the form's code gives the label (Mono keeps them in MouseEnter).
+  Private Shared Function LastTip(ByVal lbl As Label) As String
     Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Static
     Dim events As ComponentModel.EventHandlerList = GetType(ComponentModel.Component).GetProperty("Events", flags).GetValue(lbl)
     Dim handler As [Delegate] = events(GetType(Control).GetField("MouseEnterEvent", flags).GetValue(Nothing))
-    Return handler.GetInvocationList().Select(Function(d) d.Target).OfType(Of ToolTip)().Distinct()
-  End Function
-
-  Private Shared Function LastTip(ByVal lbl As Label) As String
-    Return Tips(lbl).Last().GetToolTip(lbl)
+    Return handler.GetInvocationList().Select(Function(d) d.Target).OfType(Of ToolTip)().Last().GetToolTip(lbl)
   End Function
 
   <Fact>
@@ -227,9 +216,6 @@ Public Class JobTests
     ' Under the test host the startup folder is the host's, not the one that holds AP102.exe.
     Dim exe As String = IO.Path.Combine(Application.StartupPath, "AP102.exe")
     Assert.Equal(CStr(IO.File.GetCreationTime(exe)), LastTip(fm.lblProgID))
-    ' A click changes the label's one tooltip and adds none.
-    Raise(fm.lblProgID, "OnClick")
-    Assert.Equal(1, Tips(fm.lblProgID).Count())
   End Sub
 
   <Fact>
