@@ -336,10 +336,8 @@ L1:
     Private Sub fgShift_ValidateEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.ValidateEditEventArgs) Handles fgShift.ValidateEdit
         On Error GoTo L1
 
-        ' vWhereRow holds the column index and vWhereCol holds the row index. The Select and the
-        ' UpdDate write-back below rely on that.
-        Dim vWhereRow As Integer = e.Col
-        Dim vWhereCol As Integer = e.Row
+        Dim vWhereCol As Integer = e.Col
+        Dim vWhereRow As Integer = e.Row
 
         Dim vsNewVal As String
         vsNewVal = fgShift.EditText
@@ -354,7 +352,7 @@ L1:
         Dim vSQL As String
         Dim vRs As FitsRS
 
-        Select Case vWhereRow
+        Select Case vWhereCol
             ' RNo, FileDate and UpdDate write nothing here, but the UpdDate re-read below still
             ' runs for them.
             Case FGShift_RNo ' 0
@@ -414,7 +412,7 @@ L1:
         vSQL = "select * from SHIFT "
         vSQL = vSQL & " Where Rno = " & " " & vRno
         vRs = goFC.Execute(vSQL, 0)
-        fgShift.TextMatrix(vWhereCol, FGShift_UpdDate) = vRs.Item("UpdDate")
+        fgShift.TextMatrix(vWhereRow, FGShift_UpdDate) = vRs.Item("UpdDate")
 L0:
         On Error Resume Next
         Exit Sub
@@ -550,7 +548,6 @@ L1:
 
         On Error GoTo L1
 
-        ' Unlike fgShift_ValidateEdit, here the names match the indices, so vWhereRow is the row.
         Dim vWhereCol As Integer = e.Col
         Dim vWhereRow As Integer = e.Row
 
