@@ -96,10 +96,10 @@ Public Class fmAP102
         FGSetHeader(fgRptTimeSet, _T("RNo|排序號|名稱|起始時間|結束時間|備註說明|建檔日期|修改日期", ""))
         FGLoad(fgRptTimeSet, rs)
         fgRptTimeSet.AutoSize(0)
-        fgRptTimeSet.ColAlignment(1) = C1.Win.C1FlexGrid.Classic.AlignmentSettings.flexAlignCenterCenter
-        fgRptTimeSet.ColHidden(0) = True
-        fgRptTimeSet.ColWidth(1) = 70
-        fgRptTimeSet.ColWidth(2) = 100
+        fgRptTimeSet.ColAlignment(FGRptTime_ListNo) = C1.Win.C1FlexGrid.Classic.AlignmentSettings.flexAlignCenterCenter
+        fgRptTimeSet.ColHidden(FGRptTime_RNo) = True
+        fgRptTimeSet.ColWidth(FGRptTime_ListNo) = 70
+        fgRptTimeSet.ColWidth(FGRptTime_RptTimeName) = 100
         fgRptTimeSet.Editable = True
         fgShift.SelectionMode = C1.Win.C1FlexGrid.Classic.SelModeSettings.flexSelectionListBox
         fgRptTimeSet.SelectionMode = C1.Win.C1FlexGrid.Classic.SelModeSettings.flexSelectionListBox
@@ -344,7 +344,7 @@ L1:
         Dim vtext As String
         Dim OldVal As String
         OldVal = fgShift.Item(e.Row, e.Col)
-        Dim vRno As String = fgShift.Item(e.Row, 0)
+        Dim vRno As String = fgShift.Item(e.Row, FGShift_RNo)
         ' Val normalises the key, so an empty RNo becomes 0 and the WHERE clause targets RNo 0.
         vRno = CStr(Val(vRno))
         Dim vMsg As String
@@ -556,7 +556,7 @@ L1:
         Dim vtext As String
         Dim OldVal As String
         OldVal = fgRptTimeSet.Item(e.Row, e.Col)
-        Dim vRno As String = fgRptTimeSet.Item(e.Row, 0)
+        Dim vRno As String = fgRptTimeSet.Item(e.Row, FGRptTime_RNo)
         ' An empty RNo becomes "0" here as well.
         vRno = CStr(Val(vRno))
         Dim msgerr As String
