@@ -141,15 +141,11 @@ L1:
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim CT As String
-        CT = Format(Now, "HH:mm:ss")
 
     End Sub
 
     Private Sub cmdViewLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         On Error GoTo L1
-        Dim sCurrentDir As String
-        sCurrentDir = Application.StartupPath
 L0:
         On Error Resume Next
         Exit Sub
@@ -171,9 +167,7 @@ L1:
         ' The tooltip shows the creation time of the running executable, looked up in the startup
         ' folder.
         Dim finfo As System.IO.FileInfo = My.Computer.FileSystem.GetFileInfo(pathString & "\" & fileName)
-
-        Dim FileTime As Object = finfo.CreationTime
-        vtip.SetToolTip(Me.lblProgID, FileTime)
+        vtip.SetToolTip(Me.lblProgID, finfo.CreationTime)
 L0:
         On Error Resume Next
         Exit Sub
@@ -341,9 +335,6 @@ L1:
 
         Dim vsNewVal As String
         vsNewVal = fgShift.EditText
-        Dim vtext As String
-        Dim OldVal As String
-        OldVal = fgShift.Item(e.Row, e.Col)
         Dim vRno As String = fgShift.Item(e.Row, FGShift_RNo)
         ' Val normalises the key, so an empty RNo becomes 0 and the WHERE clause targets RNo 0.
         vRno = CStr(Val(vRno))
@@ -423,9 +414,6 @@ L1:
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-
-        Dim ls2ReturnDate As String
-        ls2ReturnDate = ""
 
         If frmDate.PickDate("", "") = False Then
             Exit Sub
@@ -553,9 +541,6 @@ L1:
 
         Dim vsNewVal As String
         vsNewVal = fgRptTimeSet.EditText
-        Dim vtext As String
-        Dim OldVal As String
-        OldVal = fgRptTimeSet.Item(e.Row, e.Col)
         Dim vRno As String = fgRptTimeSet.Item(e.Row, FGRptTime_RNo)
         ' An empty RNo becomes "0" here as well.
         vRno = CStr(Val(vRno))
@@ -699,10 +684,8 @@ L1:
     Private Sub lblDate_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblDate.DoubleClick
         On Error GoTo L1
         Dim msg As String
-        Dim RTN As String
 
         msg = ""
-        RTN = ""
 
         If FileExists(gLOGFile) Then
             OpenTxtFile(gLOGFile)
@@ -727,10 +710,8 @@ L1:
     Private Sub lblMode_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblMode.DoubleClick
         On Error GoTo L1
         Dim msg As String
-        Dim RTN As String
 
         msg = ""
-        RTN = ""
 
         If FileExists(gERRFile) Then
             OpenTxtFile(gERRFile)
