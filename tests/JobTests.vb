@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid.Classic
 
-' One test a job of fmAP102 (PROJECT.md's J1-J14, but J12, which ends the process), through the
-' form as the start joins it, against the database ap102_test that db/setup.sh makes.
+' One test a job of fmAP102 (but cmdExit's End, which ends the process), through the form as
+' the start joins it, against the database ap102_test that db/setup.sh makes.
 Public Class JobTests
   Implements IDisposable
 
@@ -79,7 +79,7 @@ Public Class JobTests
   End Function
 
   <Fact>
-  Public Sub J1_StartShowsBothTablesInOrder()
+  Public Sub StartShowsBothTablesInOrder()
     goFC.Execute("Insert Into Shift (ShiftID, ShiftName) values (2, 'B'), (1, 'A')", 0)
     goFC.Execute("Insert Into RptTimeSet (ListNo, RptTimeName) values (5, 'Y'), (3, 'X')", 0)
     Open()
@@ -97,7 +97,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Public Sub J2_AddShiftTakesNextID()
+  Public Sub AddShiftTakesNextID()
     Open()
     fm.cmdAdd1.PerformClick()
     Assert.Equal("1", Rows("Select ShiftID From Shift"))
@@ -109,7 +109,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Public Sub J4_EditShiftCell()
+  Public Sub EditShiftCell()
     goFC.Execute("Insert Into Shift (ShiftID, ShiftName, TimeB, TimeE) values (1, 'A', '08:00', '16:00')", 0)
     Open()
     Assert.True(EditCell(fm.fgShift, 1, 3, "09:15"))
@@ -133,7 +133,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Public Sub J3_DeleteSelectedShiftsAfterYes()
+  Public Sub DeleteSelectedShiftsAfterYes()
     goFC.Execute("Insert Into Shift (ShiftID) values (1), (2), (3)", 0)
     Open()
     fm.fgShift.Row = 3
@@ -150,7 +150,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Public Sub J5_AddTimeSlotTakesNextListNo()
+  Public Sub AddTimeSlotTakesNextListNo()
     Open()
     fm.tabPage.SelectedTab = fm.pag2
     fm.cmdAdd2.PerformClick()
@@ -163,7 +163,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Public Sub J6_DeleteSelectedTimeSlot()
+  Public Sub DeleteSelectedTimeSlot()
     goFC.Execute("Insert Into RptTimeSet (ListNo) values (1), (2)", 0)
     Open()
     fm.tabPage.SelectedTab = fm.pag2
@@ -176,7 +176,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Public Sub J7_EditTimeSlotCell()
+  Public Sub EditTimeSlotCell()
     goFC.Execute("Insert Into RptTimeSet (ListNo, RptTimeName) values (1, 'X')", 0)
     Open()
     fm.tabPage.SelectedTab = fm.pag2
@@ -190,7 +190,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Public Sub J8_GridClickShowsFormatHint()
+  Public Sub GridClickShowsFormatHint()
     Open()
     Raise(fm.fgRptTimeSet, "OnClick")
     Assert.Equal("格式(5碼): HH:mm", fm.lblMsg.Text)
@@ -209,7 +209,7 @@ Public Class JobTests
   End Function
 
   <Fact>
-  Public Sub J9_ProgramFileTimes()
+  Public Sub ProgramFileTimes()
     Open()
     Assert.Equal(App.UpdateDate, LastTip(fm.lblProgID))
     Raise(fm.lblProgID, "OnClick")
@@ -219,7 +219,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Public Sub J10_J11_MissingFilesAndErrorFile()
+  Public Sub MissingFilesAndErrorFile()
     Open()
     gLOGFile = gERRFile & ".missing"
     Raise(fm.lblDate, "OnDoubleClick")
@@ -232,7 +232,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Public Sub J13_ShowFormReturnsAfterExit()
+  Public Sub ShowFormReturnsAfterExit()
     fm = New fmAP102
     Dim t As New Timer With {.Interval = 100}
     AddHandler t.Tick, Sub()
@@ -245,7 +245,7 @@ Public Class JobTests
   End Sub
 
   <Fact>
-  Public Sub J14_TestButtonTellsThirdOfMonth()
+  Public Sub TestButtonTellsThirdOfMonth()
     Open()
     Answer(DialogResult.OK, DialogResult.Yes, DialogResult.Yes)
     Raise(fm.Button1, "OnClick")
